@@ -22,7 +22,7 @@ Namespace AjaxControlToolkit
             ' The panel's style lives in its view state, so each request sets it anew.
             Dim popup As WebControl = CType(NamingContainer.FindControl(PopupControlID), WebControl)
             If shown Then
-                popup.Style.Remove("display")
+                popup.Style("display") = "block"
                 popup.Style("position") = "fixed"
                 popup.Style("left") = "50%"
                 popup.Style("top") = "50%"
