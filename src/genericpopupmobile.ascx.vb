@@ -30,8 +30,11 @@ Partial Public Class GenericPopupMobile
         ' An Integer converts to a pixel Unit, so every layout is 280 pixels wide.
         Dim popupWidth As Integer = 280
 
-        ' The thank-you row is hidden on every call.
+        ' The thank-you row is hidden on every call, and the browser-side clicks that an earlier
+        ' popup set are put back to the markup's.
         trThankYou.Visible = False
+        btnResult1.OnClientClick = String.Empty
+        btnCloseWindow.OnClientClick = "$find('mdlPopUpImSure').hide(); return false;"
         hdnCommandName.Value = commandName
         hdnCommandArgument.Value = commandArgument
 
